@@ -1,0 +1,18 @@
+using System.Windows.Forms;
+
+namespace CS04list
+{
+	public class ListComment
+	{
+		public static void SetListBox(ListBox aListBox) => theListBox = aListBox;
+
+		public static void AddComment(string comment)
+		{
+			// Comments are dropped, not queued, until SetListBox supplies a list box.
+			if (theListBox != null) theListBox.Items.Add(comment);
+		}
+
+		public static ListBox theListBox = null;
+		public static int count = 0;
+	}
+}

@@ -1,0 +1,16 @@
+Imports System.Runtime.Remoting
+Imports System.Runtime.Remoting.Channels
+Imports System.Runtime.Remoting.Channels.Tcp
+Imports CS03calc
+
+Module VB03cli
+    Sub Main()
+        Dim chnl As New TcpServerChannel(2003)
+        ChannelServices.RegisterChannel(chnl)
+        RemotingConfiguration.RegisterWellKnownServiceType( _
+          GetType(Calc), _
+          "TheCalc03", _
+          WellKnownObjectMode.SingleCall)
+        Console.ReadLine()
+    End Sub
+End Module
