@@ -3,7 +3,7 @@ namespace CS02calc
     /// <summary>
     /// Stateless, so one instance can be shared or recreated freely.
     /// </summary>
-    public class Calc
+    public class Calc : System.MarshalByRefObject
     {
         public Calc() { }
 

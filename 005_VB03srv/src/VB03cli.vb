@@ -1,7 +1,7 @@
 Imports System.Runtime.Remoting
 Imports System.Runtime.Remoting.Channels
 Imports System.Runtime.Remoting.Channels.Tcp
-Imports CS03calc
+Imports CS02calc
 
 Module VB03cli
     Sub Main()
