@@ -9,7 +9,7 @@ namespace CS04cli
 	{
 		static void Main(string[] args)
 		{
-			ChannelServices.RegisterChannel(new TcpClientChannel());
+			ChannelServices.RegisterChannel(new TcpClientChannel(), false);
 			CSlist o = (CSlist)Activator.GetObject(typeof(CSlist), "tcp://localhost:2004/TheCSlist");
 			foreach (string message in args)
 			{
