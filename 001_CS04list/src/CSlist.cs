@@ -7,9 +7,9 @@ namespace CS04list
 		public int getID()
 		{
 			// Static counter: numbering spans all CSlist instances, starting at 1.
-			ListComment.count++;
-			ListComment.AddComment("Object : getID() returns " + ListComment.count);
-			return ListComment.count;
+			int id = System.Threading.Interlocked.Increment(ref ListComment.count);
+			ListComment.AddComment("Object : getID() returns " + id);
+			return id;
 		}
 
 		public void send(string message) => ListComment.AddComment(message);

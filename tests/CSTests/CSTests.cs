@@ -2,6 +2,7 @@ using System;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Threading.Tasks;
 using System.Runtime.Remoting.Channels;
 using System.Runtime.Remoting.Channels.Tcp;
 using System.Windows.Forms;
@@ -26,12 +27,13 @@ public class CSTests
 	{
 		ListComment.SetListBox(null);
 		ListComment.AddComment("dropped");
-		new CS04srv.CS04srvForm();
+		Control.CheckForIllegalCrossThreadCalls = true;
+		new CS04srv.CS04srvForm().Show();
 		ChannelServices.RegisterChannel(new TcpClientChannel("test", null), false);
 		var list = (CSlist)Activator.GetObject(typeof(CSlist), "tcp://localhost:2004/TheCSlist");
-		Assert.Equal(1, list.getID());
-		Assert.Equal(2, list.getID());
-		list.send("hello");
+		var ids = Task.Run(() => { var result = new[] { list.getID(), list.getID() }; list.send("hello"); return result; });
+		while (!ids.IsCompleted) Application.DoEvents();
+		Assert.Equal(new[] { 1, 2 }, ids.Result);
 		ListBox box = ListComment.theListBox;
 		Assert.Equal(new[] { "Object : getID() returns 1", "Object : getID() returns 2", "hello" }, box.Items.Cast<string>());
 		typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(box, new object[] { EventArgs.Empty });
