@@ -9,8 +9,9 @@ namespace CS04list
 		public static void AddComment(string comment)
 		{
 			// Comments are dropped, not queued, until SetListBox supplies a list box; other threads hand them to its UI thread.
-			if (theListBox != null && theListBox.InvokeRequired) theListBox.Invoke(new System.Action<string>(AddComment), comment);
-			else if (theListBox != null) theListBox.Items.Add(comment);
+			if (theListBox != null)
+				if (theListBox.InvokeRequired) theListBox.Invoke(new System.Action<string>(AddComment), comment);
+				else theListBox.Items.Add(comment);
 		}
 
 		public static ListBox theListBox = null;
