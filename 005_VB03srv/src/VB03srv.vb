@@ -3,7 +3,7 @@ Imports System.Runtime.Remoting.Channels
 Imports System.Runtime.Remoting.Channels.Tcp
 Imports CS02calc
 
-Module VB03cli
+Module VB03srv
     Sub Main()
         Dim chnl As New TcpServerChannel(2003)
         ChannelServices.RegisterChannel(chnl)
